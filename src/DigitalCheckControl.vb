@@ -43,6 +43,7 @@ Partial Public Class DigitalCheckControl
         tsmiConnect.Enabled = True
         tsmiExpulse.Enabled = False
         tsmiDisconnect.Enabled = False
+        SalirToolStripMenuItem.Enabled = True
         System.Windows.Forms.Application.DoEvents()
 
     End Sub
@@ -205,6 +206,7 @@ Partial Public Class DigitalCheckControl
                     SalirToolStripMenuItem.Enabled = True
                 End If
 
+                System.Windows.Forms.Application.DoEvents()
             Loop While (Finaliza = 0)
 
         Else
@@ -403,4 +405,8 @@ Partial Public Class DigitalCheckControl
             Marcador.Image.Save(ResultPath)
         End Using
     End Sub
+
+    Private Function getWatermarkImage() As System.Drawing.Image
+        Return My.Resources.watermark
+    End Function
 End Class

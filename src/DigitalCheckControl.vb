@@ -177,9 +177,11 @@ Partial Public Class DigitalCheckControl
 
                     If rbBandaImagen.Checked Then
                         ' Each watermarked copy is saved under a name where the code line replaces
-                        ' the counter, for example 000007A.TIF becomes <codeline>A.TIF.
-                        watermarkImage(fMICR, fMICR.Replace(SiguienteImagen.ToString("000000"), MICRResult))
-                        watermarkImage(fBarra, fBarra.Replace(SiguienteImagen.ToString("000000"), MICRResult))
+                        ' the counter, for example 000007A.TIF becomes <codeline>A.TIF. With no code
+                        ' line read, the time goes before the counter: 153012_000007A.TIF.
+                        Dim Nombre As String = If(MICRResult = "", Date.Now.ToString("HHmmss") & "_" & SiguienteImagen.ToString("000000"), MICRResult)
+                        watermarkImage(fMICR, fMICR.Replace(SiguienteImagen.ToString("000000"), Nombre))
+                        watermarkImage(fBarra, fBarra.Replace(SiguienteImagen.ToString("000000"), Nombre))
                     End If
 
                     tbMICR.Text = MICRResult

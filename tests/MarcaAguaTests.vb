@@ -13,9 +13,12 @@ Public Class MarcaAguaTests
 
     <Fact>
     Public Sub BandaEImagenesKeepsBothFacesWatermarked()
-        Dim Carpeta As String = Prepara("<12345678<:0001:")
-        Cara(Path.Combine(Carpeta, "feeder", "doc0.front.png"), 200)
-        Cara(Path.Combine(Carpeta, "feeder", "doc0.rear.png"), 100)
+        ' Two more documents whose code line can't be read: each keeps its own images.
+        Dim Carpeta As String = Prepara("<12345678<:0001:", "", "")
+        For i As Integer = 0 To 2
+            Cara(Path.Combine(Carpeta, "feeder", "doc" & i & ".front.png"), 200)
+            Cara(Path.Combine(Carpeta, "feeder", "doc" & i & ".rear.png"), 100)
+        Next
         Ejecuta(
             Sub(Forma)
                 Forma.rbBandaImagen.Checked = True
@@ -34,6 +37,7 @@ Public Class MarcaAguaTests
             End Using
             Assert.False(File.Exists(Destino & "000000" & Par.Item1 & ".TIF"))
         Next
+        Assert.Equal(6, Directory.GetFiles(Carpeta, "*.TIF").Length)
     End Sub
 
     <Fact>

@@ -30,8 +30,7 @@ Partial Public Class DigitalCheckControl
 
     Private Sub bPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPara.Click
         Finaliza = 1
-        Dim iResult As Integer
-        iResult = DCC.BUICExit()
+        DCC.BUICExit()
         System.Windows.Forms.Application.DoEvents()
 
         tbInput.Text = ""
@@ -63,9 +62,7 @@ Partial Public Class DigitalCheckControl
     ''' </summary>
     Private Sub Digitaliza()
         Finaliza = 0
-        Dim RetVal As Integer
         Dim ReturnCode As Integer
-        Dim MICRLeido As String
         Dim MICRResult As String
 
         Me.Cursor = Cursors.WaitCursor
@@ -104,9 +101,9 @@ Partial Public Class DigitalCheckControl
             SalirToolStripMenuItem.Enabled = False
 
 
-            RetVal = DCC.BUICSetParam(160, 0)
+            DCC.BUICSetParam(160, 0)
 
-            RetVal = DCC.BUICSetParam(7, 0)
+            DCC.BUICSetParam(7, 0)
 
             Dim nSerie As Long
             Dim nInicial As Long
@@ -185,9 +182,8 @@ Partial Public Class DigitalCheckControl
                     End If
 
                     tbMICR.Text = MICRResult
-                    MICRLeido = MICRResult
                     System.Windows.Forms.Application.DoEvents()
-                    Call EmulaTeclado(MICRLeido)
+                    Call EmulaTeclado(MICRResult)
                     System.Windows.Forms.Application.DoEvents()
                     ' Only the counter-named originals are deleted. This is possible because
                     ' watermarkImage has already disposed the image that held them open.
@@ -267,25 +263,23 @@ Partial Public Class DigitalCheckControl
     End Sub
 
     Private Sub MuestraError(ByVal DccError As Integer)
-        ' -212 is reported as the end of the feed rather than as a failure. The dialog result
-        ' assigned back to DccError is never used.
+        ' -212 is reported as the end of the feed rather than as a failure.
         If DccError <> -212 Then
-            DccError = MessageBox.Show("Error al procesar documento:" & Environment.NewLine & Environment.NewLine & DCC.TraduceError(DccError))
+            MessageBox.Show("Error al procesar documento:" & Environment.NewLine & Environment.NewLine & DCC.TraduceError(DccError))
         Else
-            DccError = MessageBox.Show("Lectura Finalizada:" & Environment.NewLine & Environment.NewLine & "No existen más documentos en el alimentador")
+            MessageBox.Show("Lectura Finalizada:" & Environment.NewLine & Environment.NewLine & "No existen más documentos en el alimentador")
         End If
 
     End Sub
 
     ''' <summary>
     ''' Types the code line into whatever window has focus, one character at a time, and then
-    ''' presses Enter. The 100-slot array is replaced by ToCharArray, so the string's length sets
-    ''' the count.
+    ''' presses Enter.
     ''' </summary>
     Private Sub EmulaTeclado(ByVal MICR As String)
         Dim nCont As Integer
 
-        Dim miCaracter(99) As Char
+        Dim miCaracter() As Char
 
         miCaracter = MICR.Trim.ToCharArray
 
@@ -333,8 +327,7 @@ Partial Public Class DigitalCheckControl
 
     Private Sub tsmiDisconnect_Click(sender As Object, e As EventArgs) Handles tsmiDisconnect.Click
         Finaliza = 1
-        Dim iResult As Integer
-        iResult = DCC.BUICExit()
+        DCC.BUICExit()
         System.Windows.Forms.Application.DoEvents()
 
         tbInput.Text = ""
@@ -358,8 +351,7 @@ Partial Public Class DigitalCheckControl
         Else
 
             Finaliza = 1
-            Dim iResult As Integer
-            iResult = DCC.BUICExit()
+            DCC.BUICExit()
             System.Windows.Forms.Application.DoEvents()
 
             tbInput.Text = ""

@@ -141,26 +141,11 @@ Partial Public Class DigitalCheckControl
                 ' for every file argument.
                 If rbBandaImagen.Checked Then
 
-                    Dim RearImagine As String
-                    Dim FrontImage As String
-
-                    FrontImage = Chr(0)
-                    RearImagine = Chr(0)
-
-                    ReturnCode = DCC.DCCScan(fMICR, fBarra, FrontImage, RearImagine, MICRResult, nSerie, nInicial, DocSort)
+                    ReturnCode = DCC.DCCScan(fMICR, fBarra, Chr(0), Chr(0), MICRResult, nSerie, nInicial, DocSort)
                     pbFront.Visible = True
                     pbRear.Visible = True
                 Else
-                    Dim FrontImage As String
-                    FrontImage = Chr(0)
-                    Dim CodeLine As String
-                    CodeLine = Chr(0)
-                    Dim Buffer As String
-                    Buffer = Chr(0)
-                    Dim BufferBacksideOnly As String
-                    BufferBacksideOnly = Chr(0)
-
-                    ReturnCode = DCC.DCCScan(FrontImage, CodeLine, Buffer, BufferBacksideOnly, MICRResult, nSerie, nInicial, DocSort)
+                    ReturnCode = DCC.DCCScan(Chr(0), Chr(0), Chr(0), Chr(0), MICRResult, nSerie, nInicial, DocSort)
 
                     pbFront.Visible = False
                     pbRear.Visible = False

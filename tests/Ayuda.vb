@@ -32,8 +32,8 @@ Friend Module Ayuda
             End Sub)
         Hilo.SetApartmentState(Threading.ApartmentState.STA)
         Hilo.Start()
-        Assert.True(Hilo.Join(30000), "the job did not end")
-        If Falla IsNot Nothing Then Throw New Exception("the job failed", Falla)
+        Assert.True(Hilo.Join(30000), "the work on the form did not end")
+        If Falla IsNot Nothing Then Throw New Exception("the work on the form failed", Falla)
         Return Mensajes
     End Function
 
